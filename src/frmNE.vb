@@ -1,0 +1,28 @@
+Public Class frmNE
+
+    Private Sub frmNE_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Init()
+        Me.Show()
+    End Sub
+
+    Public Sub Init()
+
+        FormBorderStyle = Windows.Forms.FormBorderStyle.None
+
+        Height = Magnet.pbExpandArea.Height + 1
+        Width = Magnet.pbExpandArea.Width + 1
+
+        ' Uncovered top row and right column show the white back colour, the transparency key, so
+        ' they are see-through.
+        pic.Top = 1
+        pic.Left = 0
+
+        pic.Height = Magnet.pbExpandArea.Height
+        pic.Width = Magnet.pbExpandArea.Width
+
+        Me.DoubleBuffered = True
+        ' 0.01 under the lens, e.g. 1.0 gives 0.99.
+        Opacity = Magnet.Opacity - 0.01
+    End Sub
+
+End Class

@@ -1,0 +1,26 @@
+Public Class frmSW
+
+    Private Sub frmSW_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Init()
+    End Sub
+
+    Public Sub Init()
+
+        FormBorderStyle = Windows.Forms.FormBorderStyle.None
+
+        Height = Magnet.pbExpandArea.Height + 1
+        Width = Magnet.pbExpandArea.Width + 1
+
+        ' Left column and the extra bottom row stay on the white transparency key, so they are
+        ' see-through.
+        pic.Top = 0
+        pic.Left = 1
+
+        pic.Height = Magnet.pbExpandArea.Height
+        pic.Width = Magnet.pbExpandArea.Width
+
+        Me.DoubleBuffered = True
+        Opacity = Magnet.Opacity - 0.01
+    End Sub
+
+End Class
