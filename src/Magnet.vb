@@ -26,9 +26,9 @@ Public Class Magnet
     Private Declare Function GetCursorPos Lib "user32" (ByVal lpPoint As POINTAPI) As Long
     Private Declare Function StretchBlt Lib "gdi32" (ByVal hDC As Long, ByVal x As Long, ByVal Y As Long, ByVal nWidth As Long, ByVal nHeight As Long, ByVal hSrcDC As Long, ByVal xSrc As Long, ByVal Ysrc As Long, ByVal nSrcWidth As Long, ByVal nSrcHeight As Long, ByVal dwRop As Long) As Long
 
-    Public Declare Function BitBlt Lib "gdi32" (ByVal hDestDC As Integer, ByVal x As Integer, ByVal Y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As Integer, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Integer
-    Public Declare Function GetWindowDC Lib "user32" (ByVal hwnd As Integer) As Integer
-    Public Declare Function ReleaseDC Lib "user32" (ByVal hwnd As Integer, ByVal hdc As Integer) As Integer
+    Public Declare Function BitBlt Lib "gdi32" (ByVal hDestDC As IntPtr, ByVal x As Integer, ByVal Y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As IntPtr, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Integer
+    Public Declare Function GetWindowDC Lib "user32" (ByVal hwnd As IntPtr) As IntPtr
+    Public Declare Function ReleaseDC Lib "user32" (ByVal hwnd As IntPtr, ByVal hdc As IntPtr) As Integer
 
     'reset settings to default
     Private Sub default_settings()
@@ -363,16 +363,16 @@ Public Class Magnet
 
         Dim g As Graphics
         Dim hDest As IntPtr
-        Dim hSrc As Integer
+        Dim hSrc As IntPtr
 
         Dim x As Integer
         Dim Y As Integer
-        Dim myhwnd As Integer
+        Dim myhwnd As IntPtr
 
         x = Windows.Forms.Cursor.Position.X
         Y = Windows.Forms.Cursor.Position.Y
 
-        myhwnd = Process.GetCurrentProcess.MainWindowHandle.ToInt32
+        myhwnd = Process.GetCurrentProcess.MainWindowHandle
 
         'get the DC of the entire screen
         hSrc = GetWindowDC(0)
@@ -383,7 +383,7 @@ Public Class Magnet
         hDest = g.GetHdc
         ' The north-east capture starts at the pointer column and ends just above the pointer row.
         ' The other three captures mirror this to the west and south.
-        BitBlt(hDest.ToInt32, 0, 0, imgWidth, imgHeight, hSrc, x, Y - imgHeight, SRCCOPY) 'ne corner
+        BitBlt(hDest, 0, 0, imgWidth, imgHeight, hSrc, x, Y - imgHeight, SRCCOPY) 'ne corner
         frmNE.pic.BackgroundImage = neBMP
         g.ReleaseHdc(hDest)
 
@@ -391,7 +391,7 @@ Public Class Magnet
         frmNW.pic.BackgroundImage = Nothing
         g = Graphics.FromImage(nwBMP)
         hDest = g.GetHdc
-        BitBlt(hDest.ToInt32, 0, 0, imgWidth, imgHeight, hSrc, x - imgWidth, Y - imgHeight, SRCCOPY) 'nw corner
+        BitBlt(hDest, 0, 0, imgWidth, imgHeight, hSrc, x - imgWidth, Y - imgHeight, SRCCOPY) 'nw corner
         frmNW.pic.BackgroundImage = nwBMP
         g.ReleaseHdc(hDest)
 
@@ -399,7 +399,7 @@ Public Class Magnet
         g = Graphics.FromImage(swBMP)
         frmSW.pic.BackgroundImage = Nothing
         hDest = g.GetHdc
-        BitBlt(hDest.ToInt32, 0, 0, imgWidth, imgHeight, hSrc, x - imgWidth, Y, SRCCOPY) 'sw corner
+        BitBlt(hDest, 0, 0, imgWidth, imgHeight, hSrc, x - imgWidth, Y, SRCCOPY) 'sw corner
         frmSW.pic.BackgroundImage = swBMP
         g.ReleaseHdc(hDest)
 
@@ -408,7 +408,7 @@ Public Class Magnet
         frmSEShim.pic.BackgroundImage = Nothing
         g = Graphics.FromImage(seBMP)
         hDest = g.GetHdc
-        BitBlt(hDest.ToInt32, 0, 0, imgWidth, imgHeight, hSrc, x, Y, SRCCOPY) 'se corner
+        BitBlt(hDest, 0, 0, imgWidth, imgHeight, hSrc, x, Y, SRCCOPY) 'se corner
         frmSE.pic.BackgroundImage = seBMP
         frmSEShim.pic.BackgroundImage = seBMP
         g.ReleaseHdc(hDest)
