@@ -60,6 +60,9 @@ Public Class SettingsWindowTests
                                Forms.Magnet.cbAutofade.Checked = False
                                Forms.Magnet.tbRefreshMS.Text = "40"
                                Forms.Magnet.tbMagnifyby.Value = 50
+                               CallPrivate(Forms.Magnet.tbMagnifyby, "OnScroll", EventArgs.Empty)
+                               Forms.Magnet.tbOpacity.Value = 60
+                               CallPrivate(Forms.Magnet.tbOpacity, "OnScroll", EventArgs.Empty)
                                Forms.Magnet.btnDefaults.PerformClick()
                                Return {Forms.Magnet.cbZoomWidth.Text, Forms.Magnet.cbZoomArea.Text, Forms.Magnet.cbAutofade.Checked,
                                        Forms.Magnet.tbRefreshMS.Text, Forms.Magnet.lblMagnifyby.Text, Forms.Magnet.lblOpacity.Text,
