@@ -50,6 +50,12 @@ Friend Module Program
         target.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, args)
     End Sub
 
+    ''' <summary>Moves a slider as a user does: TrackBar raises Scroll only from its own OnScroll.</summary>
+    Public Sub Slide(slider As TrackBar, value As Integer)
+        slider.Value = value
+        CallPrivate(slider, "OnScroll", EventArgs.Empty)
+    End Sub
+
     ''' <summary>Waits while the program's message loop and timers run, until the condition holds.</summary>
     Public Sub Eventually(condition As Func(Of Boolean))
         Dim deadline = DateTime.Now.AddSeconds(10)

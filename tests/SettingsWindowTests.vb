@@ -33,8 +33,7 @@ Public Class SettingsWindowTests
     Public Sub ZoomShowsItsFactorAndCapturesLensSizeOverZoom()
         Dim zoomed = Run(Function()
                              Forms.Magnet.btnDefaults.PerformClick()
-                             Forms.Magnet.tbMagnifyby.Value = 30
-                             CallPrivate(Forms.Magnet.tbMagnifyby, "OnScroll", EventArgs.Empty)
+                             Slide(Forms.Magnet.tbMagnifyby, 30)
                              Return {Forms.Magnet.lblMagnifyby.Text, Forms.Magnet.pbZoomArea.Width, Forms.Magnet.pbZoomArea.Height}
                          End Function)
         Assert.Equal(New Object() {"3x", 85, 43}, zoomed)
@@ -44,8 +43,7 @@ Public Class SettingsWindowTests
     Public Sub MaximumOpacityGoesToTheLensWindows()
         Dim opacity = Run(Function()
                               Forms.Magnet.btnDefaults.PerformClick()
-                              Forms.Magnet.tbOpacity.Value = 60
-                              CallPrivate(Forms.Magnet.tbOpacity, "OnScroll", EventArgs.Empty)
+                              Slide(Forms.Magnet.tbOpacity, 60)
                               Return {Forms.Magnet.lblOpacity.Text, Forms.frmNE.Opacity, Forms.frmSEShim.Opacity}
                           End Function)
         Assert.Equal("60%", opacity(0))
@@ -59,10 +57,8 @@ Public Class SettingsWindowTests
                                Forms.Magnet.btnTaller.PerformClick()
                                Forms.Magnet.cbAutofade.Checked = False
                                Forms.Magnet.tbRefreshMS.Text = "40"
-                               Forms.Magnet.tbMagnifyby.Value = 50
-                               CallPrivate(Forms.Magnet.tbMagnifyby, "OnScroll", EventArgs.Empty)
-                               Forms.Magnet.tbOpacity.Value = 60
-                               CallPrivate(Forms.Magnet.tbOpacity, "OnScroll", EventArgs.Empty)
+                               Slide(Forms.Magnet.tbMagnifyby, 50)
+                               Slide(Forms.Magnet.tbOpacity, 60)
                                Forms.Magnet.btnDefaults.PerformClick()
                                Return {Forms.Magnet.cbZoomWidth.Text, Forms.Magnet.cbZoomArea.Text, Forms.Magnet.cbAutofade.Checked,
                                        Forms.Magnet.tbRefreshMS.Text, Forms.Magnet.lblMagnifyby.Text, Forms.Magnet.lblOpacity.Text,
