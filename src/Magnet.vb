@@ -48,8 +48,8 @@ Public Class Magnet
         My.Settings.slow_updates = cbUpdateifNoMotion.Checked
         My.Settings.hide_in_corner = cbPutAwayBehavior.Checked
         My.Settings.fade = cbAutofade.Checked
-        My.Settings.fade_px = tbFadeMovementThreshold.Text
-        My.Settings.refresh_speed = tbRefreshMS.Text
+        My.Settings.fade_px = Val(tbFadeMovementThreshold.Text)
+        My.Settings.refresh_speed = Val(tbRefreshMS.Text)
         My.Settings.opacity = tbOpacity.Value
         My.Settings.zoom = tbMagnifyby.Value
         My.Settings.width = cbZoomWidth.Text
@@ -173,7 +173,7 @@ Public Class Magnet
             Temp_Opacity = 25
             ' Movement beyond the threshold on either axis drops all windows to 25% opacity.
             ' tmrUnFade then restores them once the pointer stops.
-            If Math.Abs(mousex - old_x) > (tbFadeMovementThreshold.Text) Or Math.Abs(mousey - old_y) > (tbFadeMovementThreshold.Text) Then
+            If Math.Abs(mousex - old_x) > Val(tbFadeMovementThreshold.Text) Or Math.Abs(mousey - old_y) > Val(tbFadeMovementThreshold.Text) Then
                 frmNW.Opacity = (Temp_Opacity / 100)
                 frmSW.Opacity = (Temp_Opacity / 100)
                 frmNE.Opacity = (Temp_Opacity / 100)
@@ -186,6 +186,7 @@ Public Class Magnet
 
         ' The position is recorded even while the magnifier is hidden, so movement is measured
         ' from the last tick and not from when it was shown.
+        Dim last_x As Integer = old_x, last_y As Integer = old_y
         old_x = mousex
         old_y = mousey
 
@@ -202,23 +203,23 @@ Public Class Magnet
 
 
 
-        ' old_x and old_y already hold this tick's position here, so each case places every window
+        ' The last tick's position gives the direction of the move. Each case places every window
         ' at the same offsets from the pointer; only the order of the moves differs.
-        If mousex <= old_x And mousey <= old_y Then
+        If mousex <= last_x And mousey <= last_y Then
             'moving up and to the left
             frmSE.SetDesktopLocation(mousex, mousey + 1)
             frmSEShim.SetDesktopLocation(mousex + 1, mousey)
             frmNE.SetDesktopLocation(mousex, mousey - h)
             frmSW.SetDesktopLocation(mousex - w, mousey)
             frmNW.SetDesktopLocation(mousex - w, mousey - h)
-        ElseIf mousex <= old_x And mousey >= old_y Then
+        ElseIf mousex <= last_x And mousey >= last_y Then
             'moving down and to the left
             frmNE.SetDesktopLocation(mousex, mousey - h)
             frmNW.SetDesktopLocation(mousex - w, mousey - h)
             frmSW.SetDesktopLocation(mousex - w, mousey)
             frmSE.SetDesktopLocation(mousex, mousey + 1)
             frmSEShim.SetDesktopLocation(mousex + 1, mousey)
-        ElseIf mousex >= old_x And mousey <= old_y Then
+        ElseIf mousex >= last_x And mousey <= last_y Then
             'moving up and to the right
             frmSW.SetDesktopLocation(mousex - w, mousey)
             frmNW.SetDesktopLocation(mousex - w, mousey - h)
@@ -272,9 +273,9 @@ Public Class Magnet
         tmrUpdate.Tag += 1
         If tmrUpdate.Tag > 20 Then tmrUpdate.Tag = 1
 
-        ' An empty box would make Int fail, so the interval is left unchanged until a value is
+        ' An interval must be above 0, so an empty box or 0 leaves it unchanged until a value is
         ' typed.
-        If tbRefreshMS.Text <> "" Then tmrUpdate.Interval = Int(tbRefreshMS.Text)
+        If Val(tbRefreshMS.Text) > 0 Then tmrUpdate.Interval = Val(tbRefreshMS.Text)
     End Sub
 
     ''' <summary>
@@ -386,6 +387,7 @@ Public Class Magnet
         BitBlt(hDest, 0, 0, imgWidth, imgHeight, hSrc, x, Y - imgHeight, SRCCOPY) 'ne corner
         frmNE.pic.BackgroundImage = neBMP
         g.ReleaseHdc(hDest)
+        g.Dispose()
 
         'NW CORNER
         frmNW.pic.BackgroundImage = Nothing
@@ -394,6 +396,7 @@ Public Class Magnet
         BitBlt(hDest, 0, 0, imgWidth, imgHeight, hSrc, x - imgWidth, Y - imgHeight, SRCCOPY) 'nw corner
         frmNW.pic.BackgroundImage = nwBMP
         g.ReleaseHdc(hDest)
+        g.Dispose()
 
         'SW CORNER
         g = Graphics.FromImage(swBMP)
@@ -402,6 +405,7 @@ Public Class Magnet
         BitBlt(hDest, 0, 0, imgWidth, imgHeight, hSrc, x - imgWidth, Y, SRCCOPY) 'sw corner
         frmSW.pic.BackgroundImage = swBMP
         g.ReleaseHdc(hDest)
+        g.Dispose()
 
         'SE CORNER
         frmSE.pic.BackgroundImage = Nothing
@@ -412,8 +416,9 @@ Public Class Magnet
         frmSE.pic.BackgroundImage = seBMP
         frmSEShim.pic.BackgroundImage = seBMP
         g.ReleaseHdc(hDest)
+        g.Dispose()
 
-        ReleaseDC(myhwnd, hSrc)
+        ReleaseDC(0, hSrc)
 
     End Sub
 

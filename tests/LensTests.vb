@@ -80,11 +80,17 @@ Public Class LensTests
                                 Tick()
                                 Dim faded = Forms.frmSEShim.Opacity
                                 CallPrivate(Forms.Magnet, "tmrUnFade_Tick", Nothing, EventArgs.Empty)
-                                Return {withinThreshold, faded, Forms.frmNE.Opacity}
+                                Dim unfaded = Forms.frmNE.Opacity
+                                ' An empty box is a threshold of 0: a move of one pixel fades.
+                                Forms.Magnet.tbFadeMovementThreshold.Text = ""
+                                Cursor.Position = Pointer + New Size(15, 41)
+                                Tick()
+                                Return {withinThreshold, faded, unfaded, Forms.frmSW.Opacity}
                             End Function)
         Assert.Equal(0.99, opacities(0), 3)
         Assert.Equal(0.25, opacities(1), 3)
         Assert.Equal(0.3, opacities(2), 3)
+        Assert.Equal(0.25, opacities(3), 3)
         Eventually(Function() Run(Function() Math.Abs(Forms.frmSW.Opacity - 0.99) < 0.001))
     End Sub
 
@@ -104,15 +110,18 @@ Public Class LensTests
     End Sub
 
     <Fact>
-    Public Sub UpdateIntervalFollowsTheRefreshBoxUnlessEmpty()
+    Public Sub UpdateIntervalFollowsTheRefreshBoxUnlessEmptyOrZero()
         Dim intervals = Run(Function()
                                 Forms.Magnet.tbRefreshMS.Text = "40"
                                 Tick()
                                 Dim typed = Forms.Magnet.tmrUpdate.Interval
                                 Forms.Magnet.tbRefreshMS.Text = ""
                                 Tick()
-                                Return {typed, Forms.Magnet.tmrUpdate.Interval}
+                                Dim empty = Forms.Magnet.tmrUpdate.Interval
+                                Forms.Magnet.tbRefreshMS.Text = "0"
+                                Tick()
+                                Return {typed, empty, Forms.Magnet.tmrUpdate.Interval}
                             End Function)
-        Assert.Equal({40, 40}, intervals)
+        Assert.Equal({40, 40, 40}, intervals)
     End Sub
 End Class

@@ -75,6 +75,9 @@ Public Class SettingsWindowTests
                 Forms.Magnet.btnTaller.PerformClick()
                 Forms.Magnet.cbUpdateifNoMotion.Checked = True
                 Forms.Magnet.tbMagnifyby.Value = 30
+                ' Boxes left empty must not keep the rest from being saved.
+                Forms.Magnet.tbFadeMovementThreshold.Text = ""
+                Forms.Magnet.tbRefreshMS.Text = ""
             End Sub)
         [Stop]()
         Start()
