@@ -368,12 +368,9 @@ Public Class Magnet
 
         Dim x As Integer
         Dim Y As Integer
-        Dim myhwnd As IntPtr
 
         x = Windows.Forms.Cursor.Position.X
         Y = Windows.Forms.Cursor.Position.Y
-
-        myhwnd = Process.GetCurrentProcess.MainWindowHandle
 
         'get the DC of the entire screen
         hSrc = GetWindowDC(0)
