@@ -12,8 +12,7 @@ Public Class frmNE
         Height = Magnet.pbExpandArea.Height + 1
         Width = Magnet.pbExpandArea.Width + 1
 
-        ' Uncovered top row and right column show the white back colour, the transparency key, so
-        ' they are see-through.
+        ' The uncovered top row and right column show the black back colour that Magnet sets.
         pic.Top = 1
         pic.Left = 0
 

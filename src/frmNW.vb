@@ -13,7 +13,7 @@ Public Class frmNW
         Height = Magnet.pbExpandArea.Height + 1
         Width = Magnet.pbExpandArea.Width + 1
 
-        ' Top row and left column stay on the white transparency key, so they are see-through.
+        ' The top row and left column show the black back colour that Magnet sets.
         pic.Top = 1
         pic.Left = 1
 

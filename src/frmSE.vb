@@ -12,8 +12,8 @@ Public Class frmSE
         Height = Magnet.pbExpandArea.Height
         Width = Magnet.pbExpandArea.Width + 1
 
-        ' The picture's top row is clipped, and the window's bottom row and right column stay
-        ' white, hence see-through.
+        ' The picture's top row is clipped, and the window's bottom row and right column show the
+        ' black back colour that Magnet sets.
         pic.Top = -1
         pic.Left = 0
 

@@ -11,8 +11,7 @@ Public Class frmSW
         Height = Magnet.pbExpandArea.Height + 1
         Width = Magnet.pbExpandArea.Width + 1
 
-        ' Left column and the extra bottom row stay on the white transparency key, so they are
-        ' see-through.
+        ' The left column and the extra bottom row show the black back colour that Magnet sets.
         pic.Top = 0
         pic.Left = 1
 
