@@ -84,8 +84,8 @@ Public Class Magnet
         'center opacity label over trackbar value
         lblOpacity.Text = tbOpacity.Value & "%"
         ' This places the label along the track in proportion to the value. Twice LBL_WIDTH is
-        ' reserved for the label's own width. For example, zoom 20 gives pct 11 and newX = 6 +
-        ' 166*11/100, which is about 24.
+        ' reserved for the label's own width. For example, the zoom label below gets pct 11 at zoom
+        ' 20, so newX = 6 + 166*11/100, which is about 24.
         pct = 100 * (tbOpacity.Value - tbOpacity.Minimum) / (tbOpacity.Maximum - tbOpacity.Minimum)
         newX = tbOpacity.Left + (tbOpacity.Width - (LBL_WIDTH * 2)) * pct / 100
         lblOpacity.Left = newX

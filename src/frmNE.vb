@@ -20,7 +20,7 @@ Public Class frmNE
         pic.Width = Magnet.pbExpandArea.Width
 
         Me.DoubleBuffered = True
-        ' 0.01 under the lens, e.g. 1.0 gives 0.99.
+        ' 0.01 under the settings window's opacity, e.g. 1.0 gives 0.99.
         Opacity = Magnet.Opacity - 0.01
     End Sub
 
